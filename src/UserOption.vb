@@ -11,14 +11,16 @@ Namespace Global.net.talnotra.UserOption
 			strKeyName = "Software\" & companyName & "\" & productName & "\" & sectionName
 		End Sub
 
-		''値を読む。キーも値もないときは既定値
+		''値を既定値の型で読む。キーも値もないとき、その型にできないときは既定値
 		Friend Function GetValue(ByVal name As String, ByVal defaultValue As Object) As Object
 			Dim key As RegistryKey = Registry.CurrentUser.OpenSubKey(strKeyName)
 			If key Is Nothing Then
 				Return defaultValue
 			End If
 			Try
-				Return key.GetValue(name, defaultValue)
+				Return Convert.ChangeType(key.GetValue(name, defaultValue), defaultValue.GetType())
+			Catch ex As Exception
+				Return defaultValue
 			Finally
 				key.Close()
 			End Try
@@ -48,10 +50,7 @@ Namespace Global.net.talnotra.UserOption
 			strName = name
 			Value = defaultValue
 			If load Then
-				Try
-					Value = CBool(appsec.GetValue(strName, defaultValue))
-				Catch ex As Exception
-				End Try
+				Value = CBool(appsec.GetValue(strName, defaultValue))
 			End If
 		End Sub
 
@@ -69,7 +68,7 @@ Namespace Global.net.talnotra.UserOption
 		Private intMaximum As Integer
 		Private intValue As Integer
 
-		''load が True なら保存された値を読む。数値でない値は既定値のまま
+		''load が True なら保存された値を読む
 		Public Sub New(ByVal section As CurrentUserApplicationSection, ByVal name As String, ByVal minimum As Integer, ByVal maximum As Integer, ByVal defaultValue As Integer, ByVal load As Boolean)
 			appsec = section
 			strName = name
@@ -77,10 +76,7 @@ Namespace Global.net.talnotra.UserOption
 			intMaximum = maximum
 			Value = defaultValue
 			If load Then
-				Try
-					Value = CInt(appsec.GetValue(strName, defaultValue))
-				Catch ex As Exception
-				End Try
+				Value = CInt(appsec.GetValue(strName, defaultValue))
 			End If
 		End Sub
 
