@@ -54,6 +54,8 @@ Public Class OptionFormTests
 		frm.chkSmooth.Checked = True
 		frm.btnOK.PerformClick()
 		Assert.True(frm.IsDisposed)
+		''メッセージループがないので、閉じたウィンドウを X から消すために回す
+		Application.DoEvents()
 		Assert.Equal(6, New IntegerOption(section, "Darkness", 2, 8, 5, True).Value)
 		Assert.True(New BooleanOption(section, "Smooth", False, True).Value)
 		Assert.True(New BooleanOption(section, "WithoutControlKey", False, True).Value)
