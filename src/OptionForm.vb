@@ -17,7 +17,7 @@ Partial Public Class OptionForm
 		' The slider is inverted: darkness 3 shows as 7, so the left end is darkest.
 		Me.trackbarDarkness.Value = 10 - optDarkness.Value
 		Me.chkSmooth.Checked = optSmooth.Value
-		Me.lblVersion.Text = "Version." + System.Windows.Forms.Application.ProductVersion.ToString()
+		Me.lblVersion.Text = "Version." + System.Windows.Forms.Application.ProductVersion
 	End Sub
 
 	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
